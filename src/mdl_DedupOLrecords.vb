@@ -14,10 +14,35 @@ Module mdl_DedupOLrecords
     Private Const LicGenericVolSerialNo As String = "4969773161"
     Private Const LicFactor1 As Decimal = 5.89
     Private Const LicFactor2 As Decimal = 1.125
+
+    Public DevEnviron As Boolean
+    Public BINPath As String
+    Public HOMEPath As String
+    Public IniFileName As String
+    Public LicFileName As String
+    Public LicCheck As Boolean
+    Public pickFolderFlg As Boolean
+    Public FolderNames() As String
+    Public SuchKeyValue(1) As String
+    Public msg As String
+    Public PlatformType As String
 #End Region
 
 #Region "Importings"
 
+    Private Const REG_SZ As Integer = 1
+
+    Private Structure SECURITY_ATTRIBUTES
+        Dim nLength As Integer
+        Dim lpSecurityDescriptor As Integer
+        Dim bInheritHandle As Integer
+    End Structure
+
+    Private Declare Function RegCreateKeyEx Lib "advapi32.dll" Alias "RegCreateKeyExA" (ByVal hKey As Integer, ByVal lpSubKey As String, ByVal Reserved As Integer, ByVal lpClass As String, ByVal dwOptions As Integer, ByVal samDesired As Integer, ByRef lpSecurityAttributes As SECURITY_ATTRIBUTES, ByRef phkResult As Integer, ByRef lpdwDisposition As Integer) As Integer
+    Private Declare Function RegSetValueEx Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Integer, ByVal lpValueName As String, ByVal Reserved As Integer, ByVal dwType As Integer, ByVal lpData As String, ByVal cbData As Integer) As Integer
+    Private Declare Function RegDeleteValue Lib "advapi32.dll" Alias "RegDeleteValueA" (ByVal hKey As Integer, ByVal lpValueName As String) As Integer
+    Private Declare Function RegDeleteKey Lib "advapi32.dll" Alias "RegDeleteKeyA" (ByVal hKey As Integer, ByVal lpSubKey As String) As Integer
+    Private Declare Function RegCloseKey Lib "advapi32.dll" (ByVal hKey As Integer) As Integer
 #End Region
 
 #Region "Public Functions"
