@@ -803,7 +803,8 @@ Module mdl_DedupOLrecords
                 If IsNothing(objOutlookFolder) Then objOutlookFolder = NamespaceMAPI.PickFolder
                 olkFolder = objOutlookFolder.FolderPath
             Else
-                olkFolder = "//" & tssl.Text
+                ' The status label holds Read's message now, so the folder that was read is used.
+                olkFolder = objOutlookFolder.FolderPath
             End If
             olkFolder = Replace(olkFolder, "\", "/")
 
@@ -982,6 +983,8 @@ Module mdl_DedupOLrecords
                                         If MyPrimKeyNum = 0 Then
                                             MyPrimKeyNum = 1
                                         End If
+                                        ' Nothing is left to delete once the kept record was the group's last.
+                                        If MyPrimKeyNum > UBound(MyPrimKey) Then Exit For
 
                                         ' --- jedes MAPI Outlook Item durchwandern und gleiche löschen ---
                                         For Each row In objOutlookFolder.Items
@@ -1020,6 +1023,7 @@ Module mdl_DedupOLrecords
                                         If MyPrimKeyNum = KeepAny - 1 Then
                                             MyPrimKeyNum = MyPrimKeyNum + 1
                                         End If
+                                        If MyPrimKeyNum > UBound(MyPrimKey) Then Exit For
 
                                         ' --- jedes MAPI Outlook Item durchwandern und gleiche löschen ---
                                         For Each row In objOutlookFolder.Items
