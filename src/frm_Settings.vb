@@ -217,7 +217,7 @@ Public Class frm_Settings
         Dim index As Integer
 
         ' Sprachschlüssel holen:
-        Dim displayItems As Object = lc.GetLanguages(cls_LanguageCollector.LanguageNameDisplay.NativeAndEnglishName, index)
+        Dim displayItems As Object = lc.GetLanguages(cls_LanguageCollector.LanguageNameDisplay.EnglishDisplayname, index)
 
         ' Sprachen in ComboBox anzeigen:
         cmbLanguage.Items.AddRange(displayItems)
