@@ -713,10 +713,9 @@ Module mdl_DedupOLrecords
                     End Try
 
                 Else
-                    ' The status line shows a fixed English text for unsupported folders.
                     selItem = CType(cmbl.SelectedItem, cls_CultureInfoDisplayItem)
                     msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(My.Forms.frm_DedupOLrecords, "Message8", selItem.CultureInfo)
-                    tssl.Text = "This is an unsupported folder type."
+                    tssl.Text = msg
                 End If
 
                 Call Application.DoEvents()
