@@ -2,7 +2,10 @@ Imports System.IO
 
 Namespace Global.System.Globalization
 
-    ''' <summary>The languages the program can show: its neutral language, English, and each language whose satellite resources stand beside it.</summary>
+    ''' <summary>
+    ''' The languages the program can show: its neutral language, English, and each language whose
+    ''' satellite resources stand beside it.
+    ''' </summary>
     Public Class cls_LanguageCollector
 
         Public Enum LanguageNameDisplay
