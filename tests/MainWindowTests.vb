@@ -27,35 +27,33 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>Serves text once at a free address of this machine, which General/UpdateURL names.</summary>
-    Private Shared Function ServeVersion(ByVal text As String) As Task
-        Dim port As Integer
+    Private Shared Function ServeVersion(ByVal text As String) As HttpListener
         Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
         probe.Start()
-        port = CType(probe.LocalEndpoint, IPEndPoint).Port
+        Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
         probe.Stop()
+
         Dim server As New HttpListener
         server.Prefixes.Add("http://127.0.0.1:" & port & "/")
         server.Start()
         FreshHome("General|UpdateURL|http://127.0.0.1:" & port & "/zenveNo.version")
-        Return Task.Run(Sub()
-                            Dim ctx As HttpListenerContext = server.GetContext()
-                            Dim body() As Byte = System.Text.Encoding.ASCII.GetBytes(text)
-                            ctx.Response.ContentLength64 = body.Length
-                            ctx.Response.OutputStream.Write(body, 0, body.Length)
-                            ctx.Response.Close()
-                            server.Stop()
-                        End Sub)
+        Task.Run(Sub()
+                     Dim ctx As HttpListenerContext = server.GetContext()
+                     Dim body() As Byte = System.Text.Encoding.ASCII.GetBytes(text)
+                     ctx.Response.ContentLength64 = body.Length
+                     ctx.Response.OutputStream.Write(body, 0, body.Length)
+                     ctx.Response.Close()
+                 End Sub)
+        Return server
     End Function
 
     <Theory>
     <InlineData("1.3.0", "A newer version 1.3.0 is available (this is 1.2.0.0).")>
     <InlineData("1.2.0.0", "Version 1.2.0.0 is up to date.")>
     Public Sub CheckForUpdates_TellsWhetherANewerVersionIsServed(ByVal served As String, ByVal told As String)
-        Dim serving As Task = ServeVersion(served)
-        Using frm As frm_DedupOLrecords = OpenMainWindow()
+        Using server As HttpListener = ServeVersion(served), frm As frm_DedupOLrecords = OpenMainWindow()
             Assert.Equal(told, WithDialogs(Sub() frm.mnuCheck4Updates.PerformClick()).Single())
         End Using
-        serving.Wait()
     End Sub
 
     <Fact>
