@@ -7,17 +7,25 @@ Namespace Global.System.Globalization
 
         Public Shared ReadOnly Property Instance As New cls_FormLanguageSwitchSingleton
 
+        ' One resource manager per form type, so its loaded resources serve every later call.
+        Private ReadOnly m_Resources As New Dictionary(Of Type, ComponentResourceManager)
+
         Private Sub New()
         End Sub
 
         ''' <summary>Applies the form's resources in culture to its controls, at any depth.</summary>
         Public Sub ChangeLanguage(ByVal frm As Form, ByVal culture As CultureInfo)
-            ApplyToControls(New ComponentResourceManager(frm.GetType()), frm.Controls, culture)
+            ApplyToControls(ResourcesOf(frm), frm.Controls, culture)
         End Sub
 
         ''' <summary>The string id from the form's resources in culture.</summary>
         Public Function GetMessageInfo(ByVal frm As Form, ByVal id As String, ByVal culture As CultureInfo) As String
-            Return New ComponentResourceManager(frm.GetType()).GetString(id, culture)
+            Return ResourcesOf(frm).GetString(id, culture)
+        End Function
+
+        Private Function ResourcesOf(ByVal frm As Form) As ComponentResourceManager
+            If Not m_Resources.ContainsKey(frm.GetType()) Then m_Resources(frm.GetType()) = New ComponentResourceManager(frm.GetType())
+            Return m_Resources(frm.GetType())
         End Function
 
         Private Sub ApplyToControls(ByVal resources As ComponentResourceManager, ByVal ctrls As Control.ControlCollection, ByVal culture As CultureInfo)
