@@ -118,12 +118,16 @@ Public Class frm_DedupOLrecords
                 chkUsePermPickList.Checked = CType(SuchKeyValue(1), Boolean)
                 mySelfmadeClass.SucheKeyInSYSDirect("General", "IncludeSubFolder", SuchKeyValue, IniFileName)
                 chkIncludeSubFolder.Checked = CType(SuchKeyValue(1), Boolean)
+                mySelfmadeClass.SucheKeyInSYSDirect("General", "AutoUpdateCheck", SuchKeyValue, IniFileName)
+                mnuSetAutoUpdateCheck.Checked = CType(SuchKeyValue(1), Boolean)
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
 
             CheckVersion(Me)
             Me.Show()
+            ' The automatic check is the quiet one: it tells only of a newer version.
+            If mnuSetAutoUpdateCheck.Checked = True Then Call New cls_Check4Update().Check4Update(False)
         Catch ex As Exception
             StoreDebugInfoFile("Sub: frm_DedupOLrecords_Load - Message   : ", ex.Message, "", "", "", "")
             StoreDebugInfoFile("Sub: frm_DedupOLrecords_Load - Source    : ", ex.Source, "", "", "", "")

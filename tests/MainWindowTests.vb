@@ -65,13 +65,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub AutomaticUpdateCheck_TogglesItsMarkAndStoresIt()
-        FreshHome()
-        Using frm As frm_DedupOLrecords = OpenMainWindow()
-            frm.mnuSetAutoUpdateCheck.PerformClick()
-            Assert.Equal({"True", "True"}, {frm.mnuSetAutoUpdateCheck.Checked.ToString(), IniValue("General", "AutoUpdateCheck")})
-            frm.mnuSetAutoUpdateCheck.PerformClick()
-            Assert.Equal({"False", "False"}, {frm.mnuSetAutoUpdateCheck.Checked.ToString(), IniValue("General", "AutoUpdateCheck")})
+    Public Sub AutomaticUpdateCheck_TogglesItsMarkAndStoresIt_AndTheNextStartChecksQuietly()
+        Dim frm As frm_DedupOLrecords = Nothing
+        Using server As HttpListener = ServeVersion("1.3.0")
+            ' The shipped choice is off: the start asks nothing, so only the splash screen shows.
+            Assert.Equal({""}, WithDialogs(Sub() frm = OpenMainWindow()))
+            Using frm
+                frm.mnuSetAutoUpdateCheck.PerformClick()
+                Assert.Equal({"True", "True"}, {frm.mnuSetAutoUpdateCheck.Checked.ToString(), IniValue("General", "AutoUpdateCheck")})
+            End Using
+
+            Assert.Equal({"", "A newer version 1.3.0 is available (this is 1.2.0.0)."}, WithDialogs(Sub() frm = OpenMainWindow()))
+            Using frm
+                Assert.True(frm.mnuSetAutoUpdateCheck.Checked)
+                frm.mnuSetAutoUpdateCheck.PerformClick()
+                Assert.Equal({"False", "False"}, {frm.mnuSetAutoUpdateCheck.Checked.ToString(), IniValue("General", "AutoUpdateCheck")})
+            End Using
         End Using
     End Sub
 
