@@ -49,19 +49,26 @@ Public Class LanguageTests
     End Sub
 
     <Fact>
-    Public Sub Settings_StopsFillingAtAValueThatIsNotTrueOrFalse()
-        FreshHome("Settings|EmailTo|maybe")
+    Public Sub Settings_AnEmptyValueCountsAsFalseForReadAndDialog_AndTheOtherKeysAreKept()
+        FreshHome("General|Language|German", "Settings|EmailTo|", "Settings|EmailCC|True")
+        UseStore(<Folders><Folder Name="Inbox" Type="0"><MailItem Subject="Hi" ReceivedTime="2026-11-02T10:00:00"/></Folder></Folders>)
         Using frm As frm_DedupOLrecords = OpenMainWindow()
+            frm.chkUsePermPickList.Checked = True
+            frm.TreeView1.SelectedNode = frm.TreeView1.Nodes(0).Nodes(0)
+            frm.btnReadData.PerformClick()
+            Assert.Equal("KEYS: EntryId~|~Subject~|~ReceivedTime~|~CC~|~SenderEmailAddress", frm.txtHeader.Text)
+
             Dim shown As New List(Of Object)
             Dim captions As List(Of String) = WithDialogs(Sub() frm.btnSettings.PerformClick(),
                                                           Sub(dlg)
                                                               Dim settings As frm_Settings = dlg
-                                                              shown.AddRange({settings.chkEmailSenderEmailAddress.Checked, settings.chkEmailSubject.Checked})
-                                                              settings.Close()
+                                                              shown.AddRange({settings.chkEmailTo.Checked, settings.chkEmailSubject.Checked})
+                                                              settings.btnCloseSettings.PerformClick()
                                                           End Sub)
 
-            Assert.Equal({"Settings"}, captions)
-            Assert.Equal(New Object() {True, False}, shown)
+            Assert.Equal({"Einstellungen"}, captions)
+            Assert.Equal(New Object() {False, True}, shown)
+            Assert.Equal({"False", "True"}, {IniValue("Settings", "EmailTo"), IniValue("Settings", "EmailSubject")})
         End Using
     End Sub
 
