@@ -192,13 +192,13 @@ Public Class frm_DedupOLrecords
                         DetermineTreeViewIcon(1, SelImageIdx, UnselImageIdx, SubIndent, objOutlookFolder)
 
                         Dim newTreenodeChild As New TreeNode(List, SelImageIdx, UnselImageIdx)
-                        ' x - 1 and SubIndent - 1 convert Outlook's 1-based collection indexes to
-                        ' 0-based TreeNode indexes.
+                        ' x - 1 converts Outlook's 1-based store index to the 0-based TreeNode
+                        ' index. Skipped blank names leave no node, so the new child is the last.
                         TreeView1.Nodes(x - 1).Nodes.Add(newTreenodeChild)
                         Application.DoEvents()
                         newTreenode = TreeView1.Nodes.Item(x - 1)
 
-                        newTreenodeSub = newTreenode.Nodes.Item(SubIndent - 1)
+                        newTreenodeSub = newTreenode.LastNode
                         OutlookFolderNamesSub(List, newTreenodeSub, objOutlookFolder)
                     End If
                 Next SubIndent
@@ -246,7 +246,7 @@ ex:
                     Call DetermineTreeViewIcon(1, SelImageIdx, UnselImageIdx, SubIndent, objOutlookFolder)
                     node.Nodes.Add(New TreeNode(List, SelImageIdx, UnselImageIdx))
                     Application.DoEvents()
-                    newTreenodeSub = node.Nodes.Item(SubIndent - 1)
+                    newTreenodeSub = node.LastNode
                     Call OutlookFolderNamesSub(List, newTreenodeSub, objOutlookFolder)
                 End If
             Next SubIndent
@@ -314,7 +314,7 @@ ex:
                 ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And (objOutlookFolder.Folders.Item(i).Name = "Entwürfe" Or objOutlookFolder.Folders.Item(i).Name = "Drafts") Then
                     SelImageIdx = 1
                     UnselImageIdx = 13
-                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And (objOutlookFolder.Folders.Item(i).Name = "Junk-E-Mail" Or objOutlookFolder.Folders.Item(i).Name = "Junk-E-Mail") Then
+                ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And (objOutlookFolder.Folders.Item(i).Name = "Junk-E-Mail" Or objOutlookFolder.Folders.Item(i).Name = "Junk E-mail") Then
                     SelImageIdx = 5
                     UnselImageIdx = 13
                 ElseIf objOutlookFolder.Folders.Item(i).DefaultItemType = Outlook.OlItemType.olMailItem And (objOutlookFolder.Folders.Item(i).Name = "quarantine" Or objOutlookFolder.Folders.Item(i).Name = "Quarantine") Then

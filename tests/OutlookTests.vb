@@ -3,9 +3,13 @@ Imports Microsoft.Office.Interop
 ''' <summary>Folder tree, read, delete and start over on stores that the tests write.</summary>
 Public Class OutlookTests
 
-    ''' <summary>Inbox: a pair, a triple and a single by the shipped keys, and a pair in a subfolder.</summary>
+    ''' <summary>
+    ''' Inbox: a pair, a triple and a single by the shipped keys, and a pair in a subfolder; folders with
+    ''' blank names that the tree skips.
+    ''' </summary>
     Private Shared ReadOnly Mailbox As XElement =
         <Folders>
+            <Folder Name=" " Type="0"/>
             <Folder Name="Inbox" Type="0">
                 <MailItem EntryID="ID01" Subject="O'Neil" SenderEmailAddress="pat@example.com" ReceivedTime="2026-11-03T09:00:00"/>
                 <MailItem EntryID="ID02" Subject="O'Neil" SenderEmailAddress="pat@example.com" ReceivedTime="2026-11-03T09:00:00"/>
@@ -13,6 +17,7 @@ Public Class OutlookTests
                 <MailItem EntryID="ID04" Subject="Hello" SenderEmailAddress="ann@example.com" ReceivedTime="2026-11-02T10:00:00"/>
                 <MailItem EntryID="ID05" Subject="Hello" SenderEmailAddress="ann@example.com" ReceivedTime="2026-11-02T10:00:00"/>
                 <MailItem EntryID="ID06" Subject="Single" SenderEmailAddress="ann@example.com" ReceivedTime="2026-11-04T09:00:00"/>
+                <Folder Name="" Type="0"/>
                 <Folder Name="Sub" Type="0">
                     <MailItem EntryID="ID07" Subject="Plan" SenderEmailAddress="ann@example.com" ReceivedTime="2026-11-05T09:00:00"/>
                     <MailItem EntryID="ID08" Subject="Plan" SenderEmailAddress="ann@example.com" ReceivedTime="2026-11-05T09:00:00"/>
@@ -30,6 +35,7 @@ Public Class OutlookTests
                 <ContactItem EntryID="ID23" FirstName="Eva" LastName="Ek" Email1Address="eva@example.com"/>
             </Folder>
             <Folder Name="Tasks" Type="3"/>
+            <Folder Name="Junk E-mail" Type="0"/>
         </Folders>
 
     ''' <summary>Selects the mailbox's folder at index in the permanent folder list and reads it.</summary>
@@ -54,8 +60,8 @@ Public Class OutlookTests
             Dim mailboxNode As TreeNode = frm.TreeView1.Nodes(0)
             Assert.Equal("Mailbox - Test", mailboxNode.Text)
             Assert.Equal(14, mailboxNode.ImageIndex)
-            Assert.Equal({"Inbox", "Calendar", "Contacts", "Tasks"}, mailboxNode.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
-            Assert.Equal({10, 6, 7, 0}, mailboxNode.Nodes.Cast(Of TreeNode).Select(Function(n) n.ImageIndex))
+            Assert.Equal({"Inbox", "Calendar", "Contacts", "Tasks", "Junk E-mail"}, mailboxNode.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+            Assert.Equal({10, 6, 7, 0, 5}, mailboxNode.Nodes.Cast(Of TreeNode).Select(Function(n) n.ImageIndex))
             Assert.Equal("Deeper", mailboxNode.Nodes(0).Nodes(0).Nodes(0).Text)
             Assert.Equal("The folder list is complete.", frm.ToolStripStatusLabel1.Text)
 
