@@ -586,9 +586,9 @@ ex:
 
         If fil2rd.Length > 0 Then
             Me.txtJunkFileIn.Text = fil2rd
-            ' Every ".txt" in the path becomes "_out.txt". Example: "C:\lists\junk.txt" gives
-            ' "C:\lists\junk_out.txt".
-            Me.txtJunkFileOut.Text = Replace(fil2rd, ".txt", "_out.txt")
+            ' "_out" goes before the extension, whatever its case. Example: "C:\lists\junk.txt"
+            ' gives "C:\lists\junk_out.txt".
+            Me.txtJunkFileOut.Text = System.IO.Path.ChangeExtension(fil2rd, Nothing) & "_out" & System.IO.Path.GetExtension(fil2rd)
         End If
 
         Cursor.Current = Cursors.Default
@@ -720,6 +720,8 @@ ex:
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            StatusStrip1.Items(1).Text = ex.Message
+            Cursor.Current = Cursors.Default
             StoreDebugInfoFile("Sub: btnCheckJunkFile_Click - Message   : ", ex.Message, "", "", "", "")
             StoreDebugInfoFile("Sub: btnCheckJunkFile_Click - Source    : ", ex.Source, "", "", "", "")
             StoreDebugInfoFile("Sub: btnCheckJunkFile_Click - StackTrace: ", ex.StackTrace, "", "", "", "")
@@ -737,7 +739,7 @@ ex:
         SetHourglass()
         MarkButtonsFunkFile(1)
         If txtJunkFileIn.Text.Length > 0 Then
-            Me.txtJunkFileOut.Text = Replace(txtJunkFileIn.Text, ".txt", "_out.txt")
+            Me.txtJunkFileOut.Text = System.IO.Path.ChangeExtension(txtJunkFileIn.Text, Nothing) & "_out" & System.IO.Path.GetExtension(txtJunkFileIn.Text)
         End If
         Cursor.Current = Cursors.Default
     End Sub

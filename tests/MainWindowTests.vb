@@ -85,17 +85,17 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>A junk list: a repeated domain and address, an address under a listed domain, lines without "@".</summary>
-    Private Shared Function JunkFile() As String
-        Dim file As String = Path.Combine(Path.GetTempPath(), "junk.txt")
+    Private Shared Function JunkFile(ByVal name As String, ByVal outName As String) As String
+        Dim file As String = Path.Combine(Path.GetTempPath(), name)
         IO.File.WriteAllLines(file, {"@a.example", "x@c.example", "@b.example", "no address", "", "@a.example", "y@a.example", "x@c.example"})
-        IO.File.Delete(Path.Combine(Path.GetTempPath(), "junk_out.txt"))
+        IO.File.Delete(Path.Combine(Path.GetTempPath(), outName))
         Return file
     End Function
 
     <Fact>
     Public Sub JunkList_AddedFileIsCheckedForDuplicatesAndClearEmptiesTheFields()
         FreshHome()
-        Dim input As String = JunkFile()
+        Dim input As String = JunkFile("list.TXT", "list_out.TXT")
         Using frm As frm_DedupOLrecords = OpenMainWindow()
             frm.TabControl1.SelectedTab = frm.TabPage1
             WithDialogs(Sub() frm.btnAddJunkFile.PerformClick(),
@@ -104,7 +104,7 @@ Public Class MainWindowTests
                             controls.OfType(Of ComboBox).Single(Function(c) c.Name = "" AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = input
                             dlg.AcceptButton.PerformClick()
                         End Sub)
-            Assert.Equal({input, Path.Combine(Path.GetTempPath(), "junk_out.txt")}, {frm.txtJunkFileIn.Text, frm.txtJunkFileOut.Text})
+            Assert.Equal({input, Path.Combine(Path.GetTempPath(), "list_out.TXT")}, {frm.txtJunkFileIn.Text, frm.txtJunkFileOut.Text})
 
             frm.btnCheckJunkFile.PerformClick()
             Assert.Equal({"@a.example", "@b.example", "x@c.example", "y@a.example"}, File.ReadAllLines(frm.txtJunkFileOut.Text))
@@ -112,20 +112,23 @@ Public Class MainWindowTests
 
             frm.btnClearJunkFields.PerformClick()
             Assert.Equal({"", ""}, {frm.txtJunkFileIn.Text, frm.txtJunkFileOut.Text})
+
+            frm.btnCheckJunkFile.PerformClick()
+            Assert.Equal("Path/File access error.", frm.ToolStripStatusLabel1.Text)
         End Using
     End Sub
 
     <Fact>
     Public Sub JunkList_DroppedFileIsCheckedForAddressesUnderAListedDomain()
         FreshHome()
-        Dim input As String = JunkFile()
+        Dim input As String = JunkFile("junk.lst", "junk_out.lst")
         Using frm As frm_DedupOLrecords = OpenMainWindow()
             frm.TabControl1.SelectedTab = frm.TabPage1
             Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, {input}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
             GetType(Control).GetMethod("OnDragEnter", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.txtJunkFileIn, {drop})
             GetType(Control).GetMethod("OnDragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.txtJunkFileIn, {drop})
             Assert.Equal(DragDropEffects.Copy, drop.Effect)
-            Assert.Equal(Path.Combine(Path.GetTempPath(), "junk_out.txt"), frm.txtJunkFileOut.Text)
+            Assert.Equal(Path.Combine(Path.GetTempPath(), "junk_out.lst"), frm.txtJunkFileOut.Text)
 
             frm.rdoJustRelatedDomains.Checked = True
             frm.btnCheckJunkFile.PerformClick()
