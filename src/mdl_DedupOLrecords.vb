@@ -352,6 +352,7 @@ Module mdl_DedupOLrecords
                                 Loop
 
                             Catch ex As Exception
+                                Call StoreDebugInfoFile("Sub: ReadDataRecords - Message   : ", ex.Message, "", "", "", "")
                             End Try
 
                         Next
@@ -391,12 +392,12 @@ Module mdl_DedupOLrecords
                                 lb_WithKeys = lb_WithKeys & "~|~" & "Body"
                             End If
                             If CalendarOptionalAttendees Then
-                                ' Values over 250 characters are compared with >= against their
-                                ' first 250 characters. This matches any value that sorts at or
-                                ' after that prefix, while the list entry still shows the full
-                                ' value.
+                                ' Values over 250 characters are matched by their first 250
+                                ' characters: at or after that prefix and before it with its last
+                                ' character raised by one, so only values that start with it. The
+                                ' list entry still shows the full value.
                                 If Len(row.OptionalAttendees) > 250 Then
-                                    FilterSearch = FilterSearch & " And [OptionalAttendees] >= " & Quote(Left(row.OptionalAttendees, 250))
+                                    FilterSearch = FilterSearch & " And [OptionalAttendees] >= " & Quote(Left(row.OptionalAttendees, 250)) & " And [OptionalAttendees] < " & Quote(Left(row.OptionalAttendees, 249) & ChrW(AscW(Mid(row.OptionalAttendees, 250, 1)) + 1))
                                 Else
                                     ' - because FIND methode has char Value Rules
                                     FilterSearch = FilterSearch & " And [OptionalAttendees] = " & Quote(row.OptionalAttendees)
@@ -405,7 +406,7 @@ Module mdl_DedupOLrecords
                             End If
                             If CalendarRequiredAttendees Then
                                 If Len(row.RequiredAttendees) > 250 Then
-                                    FilterSearch = FilterSearch & " And [RequiredAttendees] >= " & Quote(Left(row.RequiredAttendees, 250))
+                                    FilterSearch = FilterSearch & " And [RequiredAttendees] >= " & Quote(Left(row.RequiredAttendees, 250)) & " And [RequiredAttendees] < " & Quote(Left(row.RequiredAttendees, 249) & ChrW(AscW(Mid(row.RequiredAttendees, 250, 1)) + 1))
                                 Else
                                     ' - because FIND methode has char Value Rules
                                     FilterSearch = FilterSearch & " And [RequiredAttendees] = " & Quote(row.RequiredAttendees)
@@ -525,6 +526,7 @@ Module mdl_DedupOLrecords
                                 Loop
 
                             Catch ex As Exception
+                                Call StoreDebugInfoFile("Sub: ReadDataRecords - Message   : ", ex.Message, "", "", "", "")
                             End Try
 
                         Next
@@ -703,6 +705,7 @@ Module mdl_DedupOLrecords
                                 End If
 
                             Catch ex As Exception
+                                Call StoreDebugInfoFile("Sub: ReadDataRecords - Message   : ", ex.Message, "", "", "", "")
                             End Try
 
                         Next
@@ -721,6 +724,9 @@ Module mdl_DedupOLrecords
                 Call Application.DoEvents()
 
             Next
+            ' Delete starts from objOutlookFolder, so it is left at the chosen folder, not at the
+            ' last subfolder read.
+            Call OpenFolder(FolderNames(1), NamespaceMAPI, objOutlookFolder)
 
             ' ####################################################################################################################
             ' MAPI Outlook logoff
@@ -1022,7 +1028,8 @@ Module mdl_DedupOLrecords
                                         If MyPrimKeyNum = KeepAny - 1 Then
                                             MyPrimKeyNum = MyPrimKeyNum + 1
                                         End If
-                                        If MyPrimKeyNum > UBound(MyPrimKey) Then Exit For
+                                        ' A group without the kept position loses nothing.
+                                        If MyPrimKeyNum > UBound(MyPrimKey) Or KeepAny > MyPrimKey.Length Then Exit For
 
                                         ' --- jedes MAPI Outlook Item durchwandern und gleiche löschen ---
                                         For Each row In objOutlookFolder.Items
@@ -1119,19 +1126,12 @@ Module mdl_DedupOLrecords
         Exit Sub
 
 ErrHandler:
-        ' On this error the missing subfolder is created under the current folder, and the walk
-        ' resumes with the next segment.
-        If Err.Number = -2147221233 Then
-
-            objFolder = objFolder.Folders.Add(sFolder) ' --> für Unterordner
-
-            Resume Next
-        End If
-
-        ' Error 424 is passed over and the walk goes on.
+        ' Error 424 is passed over and the walk goes on. Any other error, a folder that is not
+        ' there included, goes to the caller, so no folder is created and none other is used.
         If Err.Number = 424 Then
             Resume Next
         End If
+        Err.Raise(Err.Number, Err.Source, Err.Description)
     End Sub
 
     ''' <summary>

@@ -150,10 +150,27 @@ Public Class OutlookTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Read_MatchesLongAttendeesByTheirFirst250CharactersOnly()
+        FreshHome("Settings|CalendarRequiredAttendees|True")
+        Dim attendees As String = String.Join("; ", Enumerable.Range(1, 30).Select(Function(i) "Person " & i))
+        UseStore(<Folders>
+                     <Folder Name="Calendar" Type="1">
+                         <AppointmentItem EntryID="ID11" Subject="Board" RequiredAttendees=<%= attendees %> Start="2026-12-01T08:00:00" End="2026-12-01T09:00:00"/>
+                         <AppointmentItem EntryID="ID12" Subject="Board" RequiredAttendees=<%= attendees %> Start="2026-12-01T08:00:00" End="2026-12-01T09:00:00"/>
+                         <AppointmentItem EntryID="ID13" Subject="Board" RequiredAttendees=<%= "Zed; " & attendees %> Start="2026-12-01T08:00:00" End="2026-12-01T09:00:00"/>
+                     </Folder>
+                 </Folders>)
+        Using frm As frm_DedupOLrecords = OpenMainWindow()
+            Assert.Equal({"ID11", "ID12"}, EntryIds(ReadFromTree(frm, 0)))
+        End Using
+    End Sub
+
     <Theory>
     <InlineData("First", "", "ID01,ID03,ID06")>
     <InlineData("Last", "", "ID02,ID05,ID06")>
     <InlineData("Any", "2", "ID02,ID04,ID06")>
+    <InlineData("Any", "3", "ID01,ID02,ID05,ID06")>
     Public Sub Delete_KeepsTheChosenRecordOfEachGroup(ByVal keep As String, ByVal position As String, ByVal kept As String)
         FreshHome()
         Dim store As String = UseStore(Mailbox)
@@ -214,14 +231,12 @@ Public Class OutlookTests
     End Sub
 
     <Fact>
-    Public Sub OpenFolder_CreatesAMissingFolder()
+    Public Sub OpenFolder_RaisesForAMissingFolderAndCreatesNone()
         Dim store As String = UseStore(Mailbox)
         Dim folder As Object = Nothing
 
-        OpenFolder("//Mailbox - Test/Inbox/Archive", New Outlook.Application().GetNamespace("MAPI"), folder)
-
-        Assert.Equal("\\Mailbox - Test\Inbox\Archive", folder.FolderPath)
-        Assert.Single(XDocument.Load(store).Descendants("Folder").Where(Function(f) f.@Name = "Archive" AndAlso f.Parent.@Name = "Inbox"))
+        Assert.NotNull(Record.Exception(Sub() OpenFolder("//Mailbox - Test/Inbox/Archive", New Outlook.Application().GetNamespace("MAPI"), folder)))
+        Assert.Empty(XDocument.Load(store).Descendants("Folder").Where(Function(f) f.@Name = "Archive"))
     End Sub
 
     <Fact>

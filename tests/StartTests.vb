@@ -33,17 +33,23 @@ Public Class StartTests
     <Fact>
     Public Sub DebugLog_TakesTheErrorsWhileItsFileExists()
         FreshHome()
-        UseStore(<Folders/>)
+        UseStore(<Folders><Folder Name="Inbox" Type="0"><MailItem Subject="Hi"/></Folder></Folders>)
         Dim log As String = Path.Combine(Path.GetTempPath(), btLogging.DebugOutputFile)
         File.WriteAllText(log, "")
         Try
             Using frm As frm_DedupOLrecords = OpenMainWindow()
                 WithDialogs(Sub() frm.btnReadData.PerformClick(), Sub(dlg) dlg.CancelButton.PerformClick())
-            End Using
+                Dim lines() As String = File.ReadAllLines(log)
+                Assert.EndsWith("Debug Logging is switched on.", lines(0))
+                Assert.Contains(lines, Function(l) l.Contains("Sub: ReadDataRecords - Message   : "))
 
-            Dim lines() As String = File.ReadAllLines(log)
-            Assert.EndsWith("Debug Logging is switched on.", lines(0))
-            Assert.Contains(lines, Function(l) l.Contains("Sub: ReadDataRecords - Message   : "))
+                ' Without a key the search of each record fails.
+                FreshHome("Settings|EmailSenderEmailAddress|False", "Settings|EmailSubject|False", "Settings|EmailReceivedTime|False")
+                frm.chkUsePermPickList.Checked = True
+                frm.TreeView1.SelectedNode = frm.TreeView1.Nodes(0).Nodes(0)
+                frm.btnReadData.PerformClick()
+                Assert.Contains(File.ReadAllLines(log), Function(l) l.Contains("Sub: ReadDataRecords - Message   : Cannot parse condition."))
+            End Using
         Finally
             File.Delete(log)
         End Try
