@@ -34,8 +34,8 @@ Friend Class Systeem
     Private Structure MEMORYSTATUS
         Dim dwLength As Integer
         Dim dwMemoryLoad As Integer
-        Dim dwTotalPhys As Integer
-        Dim dwAvailPhys As Integer
+        Dim dwTotalPhys As UInteger
+        Dim dwAvailPhys As UInteger
         Dim dwTotalPageFile As Integer
         Dim dwAvailPageFile As Integer
         Dim dwTotalVirtual As Integer
@@ -212,11 +212,12 @@ Friend Class Systeem
         Dim pntNumber As Short
         Dim strRet As String = ""
         If Len(lngNumber) > 3 Then
-            pntPoint = Len(CStr(lngNumber)) \ 3
+            ' Digits are counted without a minus sign.
+            pntPoint = Len(CStr(Math.Abs(CLng(lngNumber)))) \ 3
             ' When the digit count is a multiple of three, one dot fewer is needed so the result
             ' does not start with a dot. For example, 6 digits give 6 \ 3 = 2 groups but only 1
             ' dot.
-            If pntPoint = Len(CStr(lngNumber)) / 3 Then pntPoint = pntPoint - 1
+            If pntPoint = Len(CStr(Math.Abs(CLng(lngNumber)))) / 3 Then pntPoint = pntPoint - 1
             For pntNumber = 0 To pntPoint - 1
                 strFormNumber = "." & Mid(lngNumber, Len(CStr(lngNumber)) - (pntNumber * 3 + 2), 3) & strRet
                 strRet = strFormNumber
@@ -356,8 +357,10 @@ Friend Class Systeem
         Dim strTempDir As String
 
         strTempDir = Space(50)
-        ' The buffer holds 50 characters.
+        ' The buffer holds 50 characters. A longer path gives its needed size, and the call is
+        ' made again with a buffer of that size.
         intReturn = apiTempDir(50, strTempDir)
+        If intReturn > 50 Then strTempDir = Space(intReturn) : intReturn = apiTempDir(intReturn, strTempDir)
 
         If intReturn > 0 Then
             TempDir = strTempDir
@@ -480,7 +483,7 @@ Friend Class Systeem
         If apiSerialNumber(strRoot, strNotUsed4, Len(strNotUsed4), lngSerialNum, lngNotUsed1, lngNotUsed2, strTemp, Len(strTemp)) Then
             'Turn the serial number into Hex and format
             'with upper zeros
-            strTemp = Format(Hex(lngSerialNum), "00000000")
+            strTemp = Right("00000000" & Hex(lngSerialNum), 8)
             ' Worked example: a serial of &H1234ABCD becomes "1234ABCD" and then "1234-ABCD".
             SerialNumber = Left(strTemp, 4) & "-" & Right(strTemp, 4)
         Else

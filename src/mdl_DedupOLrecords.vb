@@ -1174,17 +1174,16 @@ ErrHandler:
 
     Public Function AlignString(ByVal tssl As ToolStripStatusLabel, ByVal myString As String) As String
         Try
-            Dim f As New System.Drawing.Font(tssl.Font.FontFamily, tssl.Font.Size)
             Dim stringLength As Int16 = myString.Length
             Dim charsThatFit As Int16 = 0
 
-            Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(New Bitmap(1, 1))
+            Using f As New System.Drawing.Font(tssl.Font.FontFamily, tssl.Font.Size), bmp As New Bitmap(1, 1), g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
                 Dim sizef As Drawing.SizeF = g.MeasureString(myString, f)
 
                 ' Estimates how many characters fit from the average character width. Example: 100
                 ' characters measuring 500 px in a 300 px label give 100 / 500 * 300 * 0.99 =
-                ' 59.4, so 59 characters are kept.
-                charsThatFit = (stringLength / sizef.Width) * tssl.Width * 0.99
+                ' 59.4, so 59 characters are kept. An empty string measures 0 px and stays empty.
+                charsThatFit = If(stringLength = 0, 0, (stringLength / sizef.Width) * tssl.Width * 0.99)
                 myString = Microsoft.VisualBasic.Left(myString, charsThatFit)
             End Using
 
