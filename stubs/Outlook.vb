@@ -27,7 +27,7 @@ Namespace Microsoft.Office.Interop.Outlook
 
     ''' <summary>
     ''' The one store of the process, shared by every Application. It is read when first needed, and
-    ''' again when OUTLOOK_STORE names another file; Delete and Folders.Add write it back.
+    ''' again when OUTLOOK_STORE names another file; Delete writes it back.
     ''' </summary>
     Friend Module Store
 
@@ -118,14 +118,6 @@ Namespace Microsoft.Office.Interop.Outlook
                 Return New MAPIFolder(found)
             End Get
         End Property
-
-        ''' <summary>A new subfolder of the parent's type.</summary>
-        Public Function Add(ByVal Name As String) As MAPIFolder
-            Dim folder As New XElement("Folder", New XAttribute("Name", Name), New XAttribute("Type", If(m_Parent.@Type, "0")))
-            m_Parent.Add(folder)
-            Store.Save()
-            Return New MAPIFolder(folder)
-        End Function
 
     End Class
 
