@@ -24,101 +24,101 @@ Public Class frm_Settings
 
             ' go for Email
             clsself.SucheKeyInSYSDirect("Settings", "EmailSenderEmailAddress", SuchKeyValue, IniFileName)
-            ' SuchKeyValue(1) is converted to Boolean implicitly. The save path writes
-            ' CStr(Boolean), so "True"/"False" reads back. An empty value, as for a missing key,
-            ' leaves the box clear; any other value that does not convert throws here.
-            Me.chkEmailSenderEmailAddress.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            ' SettingFlag converts SuchKeyValue(1) to Boolean, an empty value to False. The save
+            ' path writes CStr(Boolean), so "True"/"False" reads back, but any other value that
+            ' does not convert throws here.
+            Me.chkEmailSenderEmailAddress.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "EmailTo", SuchKeyValue, IniFileName)
-            Me.chkEmailTo.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkEmailTo.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "EmailReceivedByName", SuchKeyValue, IniFileName)
-            Me.chkEmailReceivedByName.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkEmailReceivedByName.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "EmailCC", SuchKeyValue, IniFileName)
-            Me.chkEmailCC.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkEmailCC.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "EmailSubject", SuchKeyValue, IniFileName)
-            Me.chkEmailSubject.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkEmailSubject.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "EmailSenderName", SuchKeyValue, IniFileName)
-            Me.chkEmailSenderName.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkEmailSenderName.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "EmailReceivedTime", SuchKeyValue, IniFileName)
-            Me.chkEmailReceivedTime.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkEmailReceivedTime.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "EmailCreationTime", SuchKeyValue, IniFileName)
-            Me.chkEmailCreationTime.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkEmailCreationTime.Checked = SettingFlag(SuchKeyValue(1))
 
             ' go for calendar entries
             clsself.SucheKeyInSYSDirect("Settings", "CalendarSubject", SuchKeyValue, IniFileName)
-            Me.chkCalendarSubject.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkCalendarSubject.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "CalendarOrganizer", SuchKeyValue, IniFileName)
-            Me.chkCalendarOrganizer.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkCalendarOrganizer.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "CalendarLocation", SuchKeyValue, IniFileName)
-            Me.chkCalendarLocation.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkCalendarLocation.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "CalendarRequiredAttendees", SuchKeyValue, IniFileName)
             ' This control lacks the "Calendar" prefix, yet its key is
             ' "CalendarRequiredAttendees", the same key the save path uses.
-            Me.chkRequiredAttendees.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkRequiredAttendees.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "CalendarOptionalAttendees", SuchKeyValue, IniFileName)
-            Me.chkCalendarOptionalAttendees.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkCalendarOptionalAttendees.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "CalendarBody", SuchKeyValue, IniFileName)
-            Me.chkCalendarBody.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkCalendarBody.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "CalendarStart", SuchKeyValue, IniFileName)
-            Me.chkCalendarStart.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkCalendarStart.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "CalendarEnd", SuchKeyValue, IniFileName)
-            Me.chkCalendarEnd.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkCalendarEnd.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "CalendarCreationTime", SuchKeyValue, IniFileName)
-            Me.chkCalendarCreationTime.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkCalendarCreationTime.Checked = SettingFlag(SuchKeyValue(1))
 
             ' go for contact entries
             clsself.SucheKeyInSYSDirect("Settings", "ContactFirstName", SuchKeyValue, IniFileName)
-            Me.chkContactFirstName.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactFirstName.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactEmail1Address", SuchKeyValue, IniFileName)
-            Me.chkContactEmail1Address.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactEmail1Address.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactBusinessTelephoneNumber", SuchKeyValue, IniFileName)
-            Me.chkContactBusinessTelephoneNumber.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactBusinessTelephoneNumber.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactBusinessHomePage", SuchKeyValue, IniFileName)
-            Me.chkContactBusinessHomePage.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactBusinessHomePage.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactBusinessAddressStreet", SuchKeyValue, IniFileName)
-            Me.chkContactBusinessAddressStreet.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactBusinessAddressStreet.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactBusinessAddressCountry", SuchKeyValue, IniFileName)
-            Me.chkContactBusinessAddressCountry.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactBusinessAddressCountry.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactBusinessAddressCity", SuchKeyValue, IniFileName)
-            Me.chkContactBusinessAddressCity.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactBusinessAddressCity.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactMailingAddressStreet", SuchKeyValue, IniFileName)
-            Me.chkContactMailingAddressStreet.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactMailingAddressStreet.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactMailingAddressCountry", SuchKeyValue, IniFileName)
-            Me.chkContactMailingAddressCountry.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactMailingAddressCountry.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactMailingAddressCity", SuchKeyValue, IniFileName)
-            Me.chkContactMailingAddressCity.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactMailingAddressCity.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactLastName", SuchKeyValue, IniFileName)
-            Me.chkContactLastName.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactLastName.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactJobTitle", SuchKeyValue, IniFileName)
-            Me.chkContactJobTitle.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactJobTitle.Checked = SettingFlag(SuchKeyValue(1))
 
             clsself.SucheKeyInSYSDirect("Settings", "ContactCreationTime", SuchKeyValue, IniFileName)
-            Me.chkContactCreationTime.Checked = SuchKeyValue(1) <> "" AndAlso SuchKeyValue(1)
+            Me.chkContactCreationTime.Checked = SettingFlag(SuchKeyValue(1))
 
             ' read the language
             '------------------
