@@ -3,7 +3,6 @@ Imports btAbout
 Imports btLMClient
 Imports System.IO
 Imports Microsoft.Office.Interop
-Imports CBR.Ini
 Imports btLogging
 Imports Microsoft.Win32
 

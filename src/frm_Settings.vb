@@ -1,6 +1,5 @@
 Imports System.Globalization
 Imports System.IO
-Imports MAPIFolderAccess
 
 ''' <summary>
 ''' Settings dialog that mirrors one INI "Settings" key per checkbox. Load and save must use
