@@ -106,7 +106,7 @@ Public Class frm_DedupOLrecords
             picSpin.Visible = False
 
             MarkButtonsOL(0)
-            MarkButtonsFunkFile(0)
+            MarkButtonsJunkFile(0)
 
             ' This has its own Try, so a missing or non-Boolean INI value only shows a message and
             ' loading continues. btnExit_Click writes these values as "True" or "False".
@@ -485,7 +485,7 @@ ex:
     ''' Uses the same scheme as MarkButtonsOL for the junk tab: 1 marks add, 2 marks check and 3
     ''' marks clear.
     ''' </summary>
-    Public Sub MarkButtonsFunkFile(ByVal func As Int16)
+    Public Sub MarkButtonsJunkFile(ByVal func As Int16)
         Dim setFlg As Boolean
         Dim i As Int16
         For i = 1 To 3
@@ -579,7 +579,7 @@ ex:
         Dim fil2rd As String
 
         SetHourglass()
-        MarkButtonsFunkFile(1)
+        MarkButtonsJunkFile(1)
 
         fil2rd = mySelfmadeClass.GetFileName("Text files (*.txt)|*.txt|All files (*.*)|*.*")
 
@@ -608,7 +608,7 @@ ex:
 
         Try
             SetHourglass()
-            MarkButtonsFunkFile(2)
+            MarkButtonsJunkFile(2)
 
             Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
             msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message3", CultureInfoDisplayItem.CultureInfo), String)
@@ -731,12 +731,12 @@ ex:
         txtJunkFileIn.Text = String.Empty
         txtJunkFileOut.Text = String.Empty
         rdoJustDuplicateDomains.Checked = True
-        MarkButtonsFunkFile(3)
+        MarkButtonsJunkFile(3)
     End Sub
 
     Private Sub txtJunkFileIn_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtJunkFileIn.TextChanged
         SetHourglass()
-        MarkButtonsFunkFile(1)
+        MarkButtonsJunkFile(1)
         If txtJunkFileIn.Text.Length > 0 Then
             Me.txtJunkFileOut.Text = System.IO.Path.ChangeExtension(txtJunkFileIn.Text, Nothing) & "_out" & System.IO.Path.GetExtension(txtJunkFileIn.Text)
         End If
