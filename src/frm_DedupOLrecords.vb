@@ -184,9 +184,7 @@ Public Class frm_DedupOLrecords
                         CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
                         msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message1", CultureInfoDisplayItem.CultureInfo), String)
 
-                        ' Items(1) is ToolStripStatusLabel1, because the designer adds the
-                        ' progress bar at index 0.
-                        StatusStrip1.Items(1).Text = msg & List
+                        ToolStripStatusLabel1.Text = msg & List
 
                         DetermineTreeViewIcon(1, SelImageIdx, UnselImageIdx, SubIndent, objOutlookFolder)
 
@@ -208,7 +206,7 @@ Public Class frm_DedupOLrecords
         CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
         msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message2", CultureInfoDisplayItem.CultureInfo), String)
 
-        StatusStrip1.Items(1).Text = msg
+        ToolStripStatusLabel1.Text = msg
 
         Exit Sub
 ex:
@@ -240,7 +238,7 @@ ex:
                     CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
                     msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message1", CultureInfoDisplayItem.CultureInfo), String)
 
-                    StatusStrip1.Items(1).Text = msg & List
+                    ToolStripStatusLabel1.Text = msg & List
 
                     Call DetermineTreeViewIcon(1, SelImageIdx, UnselImageIdx, SubIndent, objOutlookFolder)
                     node.Nodes.Add(New TreeNode(List, SelImageIdx, UnselImageIdx))
@@ -421,7 +419,7 @@ ex:
 
     Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         ' FullPath joins node names with "/", the PathSeparator set in the designer.
-        StatusStrip1.Items(1).Text = TreeView1.SelectedNode.FullPath
+        ToolStripStatusLabel1.Text = TreeView1.SelectedNode.FullPath
     End Sub
 
     Private Sub btnStartOver_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStartOver.Click
@@ -613,7 +611,7 @@ ex:
             Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
             msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message3", CultureInfoDisplayItem.CultureInfo), String)
 
-            StatusStrip1.Items(1).Text = msg
+            ToolStripStatusLabel1.Text = msg
             Application.DoEvents()
 
             ' FreeFile gives the next unused file number. The input file is closed before the
@@ -649,7 +647,7 @@ ex:
                 For i = 0 To UBound(arrRecordDom)
                     CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
                     msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message4", CultureInfoDisplayItem.CultureInfo), String)
-                    StatusStrip1.Items(1).Text = msg & arrRecordDom(i)
+                    ToolStripStatusLabel1.Text = msg & arrRecordDom(i)
                     Application.DoEvents()
                     For j = 0 To UBound(arrRecordDom)
                         ' The first copy of each value survives, because it blanks all later
@@ -665,7 +663,7 @@ ex:
                     CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
                     msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message5", CultureInfoDisplayItem.CultureInfo), String)
 
-                    StatusStrip1.Items(1).Text = msg & arrRecordMailaddress(i)
+                    ToolStripStatusLabel1.Text = msg & arrRecordMailaddress(i)
                     Application.DoEvents()
                     For j = 0 To UBound(arrRecordMailaddress)
                         If arrRecordMailaddress(i) <> String.Empty AndAlso i <> j AndAlso arrRecordMailaddress(i) = arrRecordMailaddress(j) Then
@@ -679,7 +677,7 @@ ex:
                 For i = 0 To UBound(arrRecordDom)
                     CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
                     msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message4", CultureInfoDisplayItem.CultureInfo), String)
-                    StatusStrip1.Items(1).Text = msg & arrRecordDom(i)
+                    ToolStripStatusLabel1.Text = msg & arrRecordDom(i)
                     Application.DoEvents()
                     For j = 0 To UBound(arrRecordDom)
                         If arrRecordDom(i) <> String.Empty AndAlso i <> j AndAlso arrRecordDom(i) = arrRecordDom(j) Then
@@ -714,12 +712,12 @@ ex:
 
             CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
             msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message6", CultureInfoDisplayItem.CultureInfo), String)
-            StatusStrip1.Items(1).Text = msg
+            ToolStripStatusLabel1.Text = msg
 
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
-            StatusStrip1.Items(1).Text = ex.Message
+            ToolStripStatusLabel1.Text = ex.Message
             Cursor.Current = Cursors.Default
             StoreDebugInfoFile("Sub: btnCheckJunkFile_Click - Message   : ", ex.Message, "", "", "", "")
             StoreDebugInfoFile("Sub: btnCheckJunkFile_Click - Source    : ", ex.Source, "", "", "", "")
