@@ -95,7 +95,7 @@ Public Class frm_DedupOLrecords
             btnDeleteData.Enabled = False
 
             Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-            msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message10", CultureInfoDisplayItem.CultureInfo), String)
+            msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message10", CultureInfoDisplayItem.CultureInfo)
 
             ToolStripStatusLabel1.Text = msg
             ToolStripProgressBar1.Minimum = 0
@@ -182,7 +182,7 @@ Public Class frm_DedupOLrecords
                         List = objOutlookFolder.Folders.Item(SubIndent).Name
 
                         CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-                        msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message1", CultureInfoDisplayItem.CultureInfo), String)
+                        msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message1", CultureInfoDisplayItem.CultureInfo)
 
                         ToolStripStatusLabel1.Text = msg & List
 
@@ -204,7 +204,7 @@ Public Class frm_DedupOLrecords
 
         TreeView1.EndUpdate()
         CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-        msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message2", CultureInfoDisplayItem.CultureInfo), String)
+        msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message2", CultureInfoDisplayItem.CultureInfo)
 
         ToolStripStatusLabel1.Text = msg
 
@@ -236,7 +236,7 @@ ex:
                     List = objOutlookFolder.Folders.Item(SubIndent).Name
 
                     CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-                    msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message1", CultureInfoDisplayItem.CultureInfo), String)
+                    msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message1", CultureInfoDisplayItem.CultureInfo)
 
                     ToolStripStatusLabel1.Text = msg & List
 
@@ -430,7 +430,7 @@ ex:
         txtHeader.Text = String.Empty
 
         Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-        msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message10", CultureInfoDisplayItem.CultureInfo), String)
+        msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message10", CultureInfoDisplayItem.CultureInfo)
         ToolStripStatusLabel1.Text = msg
         ToolStripProgressBar1.Minimum = 0
         ToolStripProgressBar1.Maximum = 100
@@ -529,13 +529,13 @@ ex:
         Dim MessageID As String
         Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
 
-        MessageID = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu1", CultureInfoDisplayItem.CultureInfo), String)
+        MessageID = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu1", CultureInfoDisplayItem.CultureInfo)
         Me.mnuOptions.Text = MessageID
 
-        MessageID = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu2", CultureInfoDisplayItem.CultureInfo), String)
+        MessageID = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu2", CultureInfoDisplayItem.CultureInfo)
         Me.mnuCheck4Updates.Text = MessageID
 
-        MessageID = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu3", CultureInfoDisplayItem.CultureInfo), String)
+        MessageID = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu3", CultureInfoDisplayItem.CultureInfo)
         Me.mnuSetAutoUpdateCheck.Text = MessageID
 
     End Sub
@@ -609,7 +609,7 @@ ex:
             MarkButtonsJunkFile(2)
 
             Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-            msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message3", CultureInfoDisplayItem.CultureInfo), String)
+            msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message3", CultureInfoDisplayItem.CultureInfo)
 
             ToolStripStatusLabel1.Text = msg
             Application.DoEvents()
@@ -646,7 +646,7 @@ ex:
 
                 For i = 0 To UBound(arrRecordDom)
                     CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-                    msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message4", CultureInfoDisplayItem.CultureInfo), String)
+                    msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message4", CultureInfoDisplayItem.CultureInfo)
                     ToolStripStatusLabel1.Text = msg & arrRecordDom(i)
                     Application.DoEvents()
                     For j = 0 To UBound(arrRecordDom)
@@ -661,7 +661,7 @@ ex:
                 Next
                 For i = 0 To UBound(arrRecordMailaddress)
                     CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-                    msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message5", CultureInfoDisplayItem.CultureInfo), String)
+                    msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message5", CultureInfoDisplayItem.CultureInfo)
 
                     ToolStripStatusLabel1.Text = msg & arrRecordMailaddress(i)
                     Application.DoEvents()
@@ -676,7 +676,7 @@ ex:
 
                 For i = 0 To UBound(arrRecordDom)
                     CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-                    msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message4", CultureInfoDisplayItem.CultureInfo), String)
+                    msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message4", CultureInfoDisplayItem.CultureInfo)
                     ToolStripStatusLabel1.Text = msg & arrRecordDom(i)
                     Application.DoEvents()
                     For j = 0 To UBound(arrRecordDom)
@@ -711,7 +711,7 @@ ex:
             FileClose(filenumOut)
 
             CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
-            msg = CType(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message6", CultureInfoDisplayItem.CultureInfo), String)
+            msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message6", CultureInfoDisplayItem.CultureInfo)
             ToolStripStatusLabel1.Text = msg
 
             Cursor.Current = Cursors.Default

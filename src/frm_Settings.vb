@@ -137,7 +137,7 @@ Public Class frm_Settings
             selectedCulture = CType(cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
             ' The caption is assigned after the language switch and comes from the
             ' "SettingsHeader" entry for the selected culture.
-            msg = CStr(cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "SettingsHeader", selectedCulture.CultureInfo))
+            msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "SettingsHeader", selectedCulture.CultureInfo)
             Me.Text = msg
 
         Catch ex As Exception
