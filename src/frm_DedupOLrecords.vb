@@ -526,17 +526,13 @@ ex:
     End Sub
 
     Public Sub LoadMenuText()
-        Dim MessageID As String
         Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
 
-        MessageID = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu1", CultureInfoDisplayItem.CultureInfo)
-        Me.mnuOptions.Text = MessageID
+        Me.mnuOptions.Text = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu1", CultureInfoDisplayItem.CultureInfo)
 
-        MessageID = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu2", CultureInfoDisplayItem.CultureInfo)
-        Me.mnuCheck4Updates.Text = MessageID
+        Me.mnuCheck4Updates.Text = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu2", CultureInfoDisplayItem.CultureInfo)
 
-        MessageID = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu3", CultureInfoDisplayItem.CultureInfo)
-        Me.mnuSetAutoUpdateCheck.Text = MessageID
+        Me.mnuSetAutoUpdateCheck.Text = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu3", CultureInfoDisplayItem.CultureInfo)
 
     End Sub
 
