@@ -94,7 +94,7 @@ Public Class frm_DedupOLrecords
 
             btnDeleteData.Enabled = False
 
-            Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
+            Dim CultureInfoDisplayItem As cls_CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
             msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message10", CultureInfoDisplayItem.CultureInfo)
 
             ToolStripStatusLabel1.Text = msg
@@ -156,7 +156,7 @@ Public Class frm_DedupOLrecords
         objOL = CType(CreateObject("Outlook.Application"), Outlook.Application)
         objNS = objOL.GetNamespace("MAPI")
 
-        Dim CultureInfoDisplayItem As Object
+        Dim CultureInfoDisplayItem As cls_CultureInfoDisplayItem
 
         IndentCount = CShort(objNS.Folders.Count)
         For Indent = 1 To IndentCount
@@ -228,7 +228,7 @@ ex:
             ' looked up by name in the parent the caller passed.
             objOutlookFolder = CType(objOutlookFolder.Folders.Item(nodeName), Outlook.MAPIFolder)
 
-            Dim CultureInfoDisplayItem As Object
+            Dim CultureInfoDisplayItem As cls_CultureInfoDisplayItem
 
             Dim subIndentCount As Integer = objOutlookFolder.Folders.Count
             For SubIndent = 1 To subIndentCount
@@ -429,7 +429,7 @@ ex:
         btnDeleteData.Enabled = False
         txtHeader.Text = String.Empty
 
-        Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
+        Dim CultureInfoDisplayItem As cls_CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
         msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message10", CultureInfoDisplayItem.CultureInfo)
         ToolStripStatusLabel1.Text = msg
         ToolStripProgressBar1.Minimum = 0
@@ -526,7 +526,7 @@ ex:
     End Sub
 
     Public Sub LoadMenuText()
-        Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
+        Dim CultureInfoDisplayItem As cls_CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
 
         Me.mnuOptions.Text = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Menu1", CultureInfoDisplayItem.CultureInfo)
 
@@ -539,7 +539,7 @@ ex:
     Private Sub btnApplyLanguage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnApplyLanguage.Click
         ' SelectedItem is set only when cmbLanguage.Text matches a listed language, and the
         ' CultureInfo lookup depends on that.
-        Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
+        Dim CultureInfoDisplayItem As cls_CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
         cls_FormLanguageSwitchSingleton.Instance.ChangeLanguage(Me, CultureInfoDisplayItem.CultureInfo)
 
         LoadMenuText()
@@ -604,7 +604,7 @@ ex:
             SetHourglass()
             MarkButtonsJunkFile(2)
 
-            Dim CultureInfoDisplayItem As Object = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
+            Dim CultureInfoDisplayItem As cls_CultureInfoDisplayItem = CType(Me.cmbLanguage.SelectedItem, cls_CultureInfoDisplayItem)
             msg = cls_FormLanguageSwitchSingleton.Instance.GetMessageInfo(Me, "Message3", CultureInfoDisplayItem.CultureInfo)
 
             ToolStripStatusLabel1.Text = msg

@@ -17,9 +17,7 @@ Public Class frm_Settings
         Dim clsself = New btINIhelper.cls_SelfmadeClass
 
         Try
-            ' Declared As Object so that .CultureInfo is resolved at run time; this depends on
-            ' Option Strict being off.
-            Dim selectedCulture As Object
+            Dim selectedCulture As cls_CultureInfoDisplayItem
 
             ' go for Email
             clsself.SucheKeyInSYSDirect("Settings", "EmailSenderEmailAddress", SuchKeyValue, IniFileName)

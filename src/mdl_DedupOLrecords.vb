@@ -146,7 +146,7 @@ Module mdl_DedupOLrecords
             ' Flags, date formats and culture must be loaded before any filter is built.
             Call ReadAnalysisVariables()
 
-            Dim selItem As Object
+            Dim selItem As cls_CultureInfoDisplayItem
 
             With myCls
                 Call .SucheKeyInSYSDirect("Profile", "UseMSXAutentication", SuchKeyValue, IniFileName)
@@ -791,7 +791,7 @@ Module mdl_DedupOLrecords
 
         Try
 
-            Dim selItem As Object
+            Dim selItem As cls_CultureInfoDisplayItem
 
             With myCls
                 Call .SucheKeyInSYSDirect("Profile", "UseMSXAutentication", SuchKeyValue, IniFileName)
