@@ -475,7 +475,7 @@ Friend Class Systeem
         '(2000/XP/2003/Vista/7 or NT/95/98/ME)
 
         Dim lngSerialNum As Integer, lngNotUsed1 As Integer
-        Dim lngNotUsed2 As Integer, lngNotUsed3 As Integer
+        Dim lngNotUsed2 As Integer
         Dim strTemp As String = "", strNotUsed4 As String = ""
 
         ' Empty buffers of length 0 are passed for the volume name and file system name because

@@ -507,7 +507,6 @@ ex:
         Dim mySelfmadeClass As New cls_SelfmadeClass
 
         Dim mLanguageCollector As New cls_LanguageCollector
-        Dim DefaultDom As CultureInfo
         Dim LanguageCount As Integer
 
         Dim LanguagesAvail As Object = mLanguageCollector.GetLanguages(cls_LanguageCollector.LanguageNameDisplay.EnglishDisplayname, LanguageCount)

@@ -165,7 +165,6 @@ Module mdl_DedupOLrecords
 
             ' ####################################################################################################################
             ' MAPI Outlook Satz einlesen
-            Dim bolPicked As Boolean = False
             Dim oApp As Outlook.Application = New Outlook.Application
             Dim NamespaceMAPI As Outlook.NameSpace = oApp.GetNamespace("MAPI")
 
@@ -302,7 +301,6 @@ Module mdl_DedupOLrecords
                             Try
                                 Dim oItems As Outlook.Items = Nothing
                                 Dim oFoundItem As Object = Nothing
-                                Dim mi As Outlook._MailItem = Nothing
 
                                 oItems = objOutlookFolder.Items
                                 oFoundItem = oItems.Find(FilterSearch)
@@ -475,7 +473,6 @@ Module mdl_DedupOLrecords
                             Try
                                 Dim oItems As Outlook.Items = Nothing
                                 Dim oFoundItem As Object = Nothing
-                                Dim mi As Outlook._MailItem = Nothing
 
                                 oItems = objOutlookFolder.Items
                                 oFoundItem = oItems.Find(FilterSearch)
@@ -636,7 +633,6 @@ Module mdl_DedupOLrecords
                             Try
                                 Dim oItems As Outlook.Items = Nothing
                                 Dim oFoundItem As Object = Nothing
-                                Dim mi As Outlook._MailItem = Nothing
 
                                 oItems = objOutlookFolder.Items
                                 oFoundItem = oItems.Find(FilterSearch)
@@ -1279,8 +1275,6 @@ ErrHandler:
     End Sub
 
     Public Sub SetRegValue(ByRef func As Short, ByRef hKey As Int32, ByRef SrcRegPath As String, ByRef NewRegPath As String, ByRef RegKey As String, ByRef RegValue As String)
-        Dim lValue As Integer
-        Dim qValue As String
         Dim retVal As Short
         Dim phkResult As Integer
         Dim lpdwDisposition As Integer

@@ -278,12 +278,8 @@ Namespace Microsoft.Office.Interop.Outlook
 
     End Class
 
-    Public Interface _MailItem
-    End Interface
-
     Public Class MailItem
         Inherits ItemBase
-        Implements _MailItem
 
         Public Property SenderName As String
         Public Property SenderEmailAddress As String
