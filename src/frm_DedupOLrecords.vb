@@ -144,7 +144,7 @@ Public Class frm_DedupOLrecords
         On Error GoTo ex
         Dim objOL As Outlook.Application
         Dim objNS As Outlook.NameSpace
-        Dim i, x, SelImageIdx, UnselImageIdx As Int16
+        Dim SelImageIdx, UnselImageIdx As Int16
         Dim Indent, SubIndent, IndentCount As Short
         Dim List As String
         Dim newTreenode As TreeNode
@@ -172,8 +172,6 @@ Public Class frm_DedupOLrecords
             Dim newTreenodeRoot As New TreeNode(List, SelImageIdx, UnselImageIdx)
             TreeView1.Nodes.Add(newTreenodeRoot)
 
-            x = Indent
-
             If objOutlookFolder.Folders.Count <> 0 Then
                 Dim subIndentCount As Integer = objOutlookFolder.Folders.Count
                 For SubIndent = 1 To subIndentCount
@@ -189,11 +187,11 @@ Public Class frm_DedupOLrecords
                         DetermineTreeViewIcon(1, SelImageIdx, UnselImageIdx, SubIndent, objOutlookFolder)
 
                         Dim newTreenodeChild As New TreeNode(List, SelImageIdx, UnselImageIdx)
-                        ' x - 1 converts Outlook's 1-based store index to the 0-based TreeNode
+                        ' Indent - 1 converts Outlook's 1-based store index to the 0-based TreeNode
                         ' index. Skipped blank names leave no node, so the new child is the last.
-                        TreeView1.Nodes(x - 1).Nodes.Add(newTreenodeChild)
+                        TreeView1.Nodes(Indent - 1).Nodes.Add(newTreenodeChild)
                         Application.DoEvents()
-                        newTreenode = TreeView1.Nodes.Item(x - 1)
+                        newTreenode = TreeView1.Nodes.Item(Indent - 1)
 
                         newTreenodeSub = newTreenode.LastNode
                         OutlookFolderNamesSub(List, newTreenodeSub, objOutlookFolder)
